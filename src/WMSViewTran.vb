@@ -68,6 +68,7 @@ Public Class WMSViewTran
         AlowExport = (Mid(sAccess, 6, 1) = "1")
         AlowEmail = (Mid(sAccess, 7, 1) = "1")
         cmdPrnt.Visible = AlowPrnt
+        CompanyProfileToolStripMenuItem.Visible = AlowExport
         cmdPrnt.Enabled = True
 
         ' A missing file or text that is not a date leaves mdatefm or mdateto at their current
@@ -256,7 +257,7 @@ Public Class WMSViewTran
         mQuery += "and b.vochdate between '" & Format(mdatefm, sDtQuery) & "' and '" & Format(mdateto, sDtQuery) & "' "
         If Len(Trim(sbranlist)) > 0 Then
             mQuery = mQuery & "and b.brancode in(" & sbranlist & ") "
-            mQuery = mQuery & "and b.locacode in(" & sbranlist & ") "
+            If Len(Trim(sLocaList)) > 0 Then mQuery = mQuery & "and b.locacode in(" & sLocaList & ") "
         End If
         ' The between test has the same value at both ends, so it is an exact match. Single quotes
         ' are doubled to keep the value inside the SQL literal. The account test on a.corrcode
@@ -286,7 +287,7 @@ Public Class WMSViewTran
         mQuery += "and b.vochdate between '" & Format(mdatefm, sDtQuery) & "' and '" & Format(mdateto, sDtQuery) & "' "
         If Len(Trim(sbranlist)) > 0 Then
             mQuery = mQuery & "and b.brancode in(" & sbranlist & ") "
-            mQuery = mQuery & "and b.locacode in(" & sbranlist & ") "
+            If Len(Trim(sLocaList)) > 0 Then mQuery = mQuery & "and b.locacode in(" & sLocaList & ") "
         End If
         If Len(Trim(itemcdfm.Text)) Then
             mQuery = mQuery & "and b.itemcode between '" & Replace(itemcdfm.Text, "'", "''") & "' and '" & Replace(itemcdfm.Text, "'", "''") & "' "
@@ -319,7 +320,7 @@ Public Class WMSViewTran
         mQuery += "and b.vochdate between '" & Format(mdatefm, sDtQuery) & "' and '" & Format(mdateto, sDtQuery) & "' "
         If Len(Trim(sbranlist)) > 0 Then
             mQuery = mQuery & "and b.brancode in(" & sbranlist & ") "
-            mQuery = mQuery & "and b.locacode in(" & sbranlist & ") "
+            If Len(Trim(sLocaList)) > 0 Then mQuery = mQuery & "and b.locacode in(" & sLocaList & ") "
         End If
         If Len(Trim(itemcdfm.Text)) Then
             mQuery = mQuery & "and b.itemcode between '" & Replace(itemcdfm.Text, "'", "''") & "' and '" & Replace(itemcdfm.Text, "'", "''") & "' "
@@ -360,13 +361,13 @@ Public Class WMSViewTran
             .Columns("rowid").Width = 35
             .Columns("brancode").Width = 50
             .Columns("locacode").Width = 50
-            .Columns("VochType").Width = 75
-            .Columns("Vochno").Width = 75
-            .Columns("VochDate").Width = 75
-            .Columns("RefNo").Width = 100
-            .Columns("Remarks").Width = 150
-            .Columns("ItemCode").Width = 70
-            .Columns("ItemDesc").Width = 300
+            .Columns("vochtype").Width = 75
+            .Columns("vochno").Width = 75
+            .Columns("vochdate").Width = 75
+            .Columns("refno").Width = 100
+            .Columns("remarks").Width = 150
+            .Columns("itemcode").Width = 70
+            .Columns("itemdesc").Width = 300
         End With
 
         Cursor = Cursors.Default
@@ -453,8 +454,17 @@ Public Class WMSViewTran
 
     End Sub
 
+    ''' <summary>
+    ''' Writes the Print report to an Excel file that the user names; cancel writes nothing.
+    ''' </summary>
     Private Sub CompanyProfileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CompanyProfileToolStripMenuItem.Click
-
+        Using dlgSave As New SaveFileDialog
+            dlgSave.Filter = "Excel files (*.xls)|*.xls"
+            dlgSave.DefaultExt = "xls"
+            If dlgSave.ShowDialog(Me) = DialogResult.OK Then
+                System.IO.File.WriteAllText(dlgSave.FileName, ConvertToHtmlFile())
+            End If
+        End Using
     End Sub
 
     Private Sub ExitToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem2.Click
