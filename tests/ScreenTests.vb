@@ -86,7 +86,7 @@ Public Class ScreenTests
         IO.File.WriteAllText(DateFile, Format(Today.AddDays(-7), sDtQuery))
         RunScreen(Sub(f)
                       Assert.Equal("WMS Register @ Sample Company (admin) Rel. 1.0.0.0", f.Text)
-                      Assert.True(f.cmdPrnt.Visible)
+                      Assert.True(f.cmdPrnt.Available)
                       Assert.Equal(Today.AddDays(-7), f.datefm.Value.Date)
                       Assert.Equal({"1 - Main", "2 - City"}, f.BranchList.Items.Cast(Of String)())
                       Assert.Equal({0}, Checked(f.BranchList))
@@ -95,6 +95,14 @@ Public Class ScreenTests
                       Assert.Empty(Checked(f.LocaList))
                       Assert.Equal("Good", f.stocktypedesc.Text)
                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AccessPositionsFourAndSixHidePrintAndExport()
+        sAccess = "1110011"
+        RunScreen(Sub(f) Assert.Equal({False, True}, {f.cmdPrnt.Available, f.CompanyProfileToolStripMenuItem.Available}))
+        sAccess = "1111101"
+        RunScreen(Sub(f) Assert.Equal({True, False}, {f.cmdPrnt.Available, f.CompanyProfileToolStripMenuItem.Available}))
     End Sub
 
     <Fact>
@@ -173,7 +181,6 @@ Public Class ScreenTests
     Public Sub ExportWritesReportToChosenFile()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
         RunScreen(Sub(f)
-                      Assert.True(f.CompanyProfileToolStripMenuItem.Available)
                       f.cmdShowReport.PerformClick()
                       OnDialog(Sub(d)
                                    d.ActiveControl.Text = path
