@@ -15,10 +15,10 @@ Public Module MainModule
     Public sBranCode As Integer
     Public dtbranches As DataTable
     Public snoofbranches As Integer
-    Public mdatefm As Date = Today
-    Public mdateto As Date = Today
-    Public sDtQuery As String = "yyyy-MM-dd"
-    Public sDTDefaultFMT As String = "dd/MM/yyyy"
+    Public mdatefm As Date
+    Public mdateto As Date
+    Public sDtQuery As String = ""
+    Public sDTDefaultFMT As String = ""
     Public sReportLimitDays As Integer
     Public sYearTag As String = ""
     Public sbranlist As String = ""

@@ -29,6 +29,5 @@ Public Module StartModule
         mdatefm = Today.AddMonths(-1)
         sDtQuery = "yyyy-MM-dd"
         sDTDefaultFMT = "dd/MM/yyyy"
-        sYearTag = ""
     End Sub
 End Module

@@ -7,7 +7,11 @@ Imports System.Reflection
 ''' a window manager; the steps run one by one on timer ticks, and dialogs are closed from a timer.
 ''' </summary>
 Public Class ScreenTests
-    Private Shared ReadOnly DateFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(StartModule).Assembly.Location), "parameters", "datefm.txt")
+    Private Shared ReadOnly Property DateFile As String
+        Get
+            Return IO.Path.Combine(sStartupPath, "parameters", "datefm.txt")
+        End Get
+    End Property
 
     Public Sub New()
         StartModule.Login()
