@@ -68,7 +68,7 @@ Public Class WMSViewTran
         AlowExport = (Mid(sAccess, 6, 1) = "1")
         AlowEmail = (Mid(sAccess, 7, 1) = "1")
         cmdPrnt.Visible = AlowPrnt
-        CompanyProfileToolStripMenuItem.Visible = AlowExport
+        ExportToExcelToolStripMenuItem.Visible = AlowExport
         cmdPrnt.Enabled = True
 
         ' A missing file or text that is not a date leaves mdatefm or mdateto at their current
@@ -457,7 +457,7 @@ Public Class WMSViewTran
     ''' <summary>
     ''' Writes the Print report to an Excel file that the user names; cancel writes nothing.
     ''' </summary>
-    Private Sub CompanyProfileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CompanyProfileToolStripMenuItem.Click
+    Private Sub ExportToExcelToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportToExcelToolStripMenuItem.Click
         Using dlgSave As New SaveFileDialog
             dlgSave.Filter = "Excel files (*.xls)|*.xls"
             dlgSave.DefaultExt = "xls"

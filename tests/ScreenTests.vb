@@ -104,9 +104,9 @@ Public Class ScreenTests
     <Fact>
     Public Sub AccessPositionsFourAndSixHidePrintAndExport()
         sAccess = "1110011"
-        RunScreen(Sub(f) Assert.Equal({False, True}, {f.cmdPrnt.Available, f.CompanyProfileToolStripMenuItem.Available}))
+        RunScreen(Sub(f) Assert.Equal({False, True}, {f.cmdPrnt.Available, f.ExportToExcelToolStripMenuItem.Available}))
         sAccess = "1111101"
-        RunScreen(Sub(f) Assert.Equal({True, False}, {f.cmdPrnt.Available, f.CompanyProfileToolStripMenuItem.Available}))
+        RunScreen(Sub(f) Assert.Equal({True, False}, {f.cmdPrnt.Available, f.ExportToExcelToolStripMenuItem.Available}))
     End Sub
 
     <Fact>
@@ -190,7 +190,7 @@ Public Class ScreenTests
                                    d.ActiveControl.Text = path
                                    d.AcceptButton.PerformClick()
                                End Sub)
-                      f.CompanyProfileToolStripMenuItem.PerformClick()
+                      f.ExportToExcelToolStripMenuItem.PerformClick()
                   End Sub)
         Dim report = IO.File.ReadAllText(path)
         IO.File.Delete(path)
