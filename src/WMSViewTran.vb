@@ -42,7 +42,7 @@ Public Class WMSViewTran
 
     End Function
 
-    Private Sub GLTranlist_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub WMSViewTran_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Verstr As String = ""
         Dim ExeName As String = Me.GetType().Assembly.GetName().Name
 
@@ -423,7 +423,7 @@ Public Class WMSViewTran
     ''' <summary>
     ''' Resets the wait cursor in case the form closes while a query is running.
     ''' </summary>
-    Private Sub GLTranlist_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+    Private Sub WMSViewTran_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
         Cursor = Cursors.Default
     End Sub
 
@@ -440,17 +440,17 @@ Public Class WMSViewTran
     ''' a non-numeric code becomes 0.
     ''' </summary>
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
-        Dim vvoc As String
-        Dim pPass As String
-        Dim bBran As Decimal = 0
+        Dim vochType As String
+        Dim vochNo As String
+        Dim branCode As Decimal = 0
 
         On Error Resume Next
         With DataGridView1
-            bBran = Val(.Rows(e.RowIndex).Cells("brancode").Value)
-            vvoc = .Rows(e.RowIndex).Cells("vochtype").Value
-            pPass = .Rows(e.RowIndex).Cells("vochno").Value
+            branCode = Val(.Rows(e.RowIndex).Cells("brancode").Value)
+            vochType = .Rows(e.RowIndex).Cells("vochtype").Value
+            vochNo = .Rows(e.RowIndex).Cells("vochno").Value
         End With
-        ADLink.ShowSourceDoc(bBran, vvoc, pPass)
+        ADLink.ShowSourceDoc(branCode, vochType, vochNo)
 
     End Sub
 
