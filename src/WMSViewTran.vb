@@ -1,6 +1,6 @@
 Public Class WMSViewTran
     Private ActiInit As Integer = 0
-    Dim misErrors As VariantType
+    Dim misErrors As Integer
     Dim mQuery As String
     Dim mErrMessage As String
     Dim AlowAdd As Boolean
