@@ -22,7 +22,7 @@ Public Class WMSViewTran
             Case Keys.Enter
                 ' The match is on the runtime type name only, so a subclass with a different name
                 ' falls to Case Else.
-                Select Case ActiveControl.GetType.Name.Trim.ToString.ToUpper
+                Select Case ActiveControl.GetType.Name.ToUpper
                     Case "TextBox".ToUpper
                         System.Windows.Forms.SendKeys.Send("{tab}")
                         Return True
@@ -46,14 +46,11 @@ Public Class WMSViewTran
         Dim Verstr As String = ""
         Dim ExeName As String = Me.GetType().Assembly.GetName().Name
 
-        Dim X
-
         ' The version is read from this assembly's .dll in sComponentPath. If the file is absent,
         ' the title shows an empty release.
         ExeName += ".dll"
         If System.IO.File.Exists(sComponentPath + "\" + ExeName) Then
-            X = FileVersionInfo.GetVersionInfo(sComponentPath + "\" + ExeName)
-            Verstr = X.FileVersion.ToString
+            Verstr = FileVersionInfo.GetVersionInfo(sComponentPath + "\" + ExeName).FileVersion
         End If
 
         Me.Text = sMenudesc & " @ " & sCompName & " (" & sUserId & ") Rel. " + Verstr
@@ -186,7 +183,6 @@ Public Class WMSViewTran
         ' The pickers are then reset to today minus the limit and thirty days after that, and no
         ' query runs.
         If (sReportLimitDays <> 0) Then
-            diffDate = 0
             diffDate = DateDiff(Microsoft.VisualBasic.DateInterval.Day, mdatefm, Now())
             diffDate += 1
             If (diffDate > sReportLimitDays) Then
@@ -409,7 +405,6 @@ Public Class WMSViewTran
 
         If destout = 1 Or destout = 2 Then
             Cursor = Cursors.Default
-            strhtmlstring = ""
             strhtmlstring = ConvertToHtmlFile()
             Cursor = Cursors.Default
             frmRpt = New ShowHTMLRpt
@@ -515,11 +510,7 @@ Public Class WMSViewTran
     ''' cell style is MiddleRight. Null or blank cells become &amp;nbsp.
     ''' </summary>
     Private Function ConvertToHtmlFile() As String
-        Dim cmptitle As String
-        Dim strhtmlstring As String = ""
         Dim builderhstring As New System.Text.StringBuilder
-
-        Dim vvcode As String
 
         builderhstring.Append("<html xmlns='http://www.w3.org/1999/xhtml'>")
         builderhstring.Append("<head>")
@@ -543,13 +534,6 @@ Public Class WMSViewTran
         mQuery += "dt.ItemCode,dt.ItemDesc,"
         mQuery += "sum(isnull(dt.OpeningQty,0)) as OpeningQty,sum(isnull(dt.InwardQty,0)) as InwardQty,sum(isnull(dt.OutwardQty,0)) as OutwardQty,"
         mQuery += "sum(isnull(dt.HoldQty,0)) as HoldQty,sum(isnull(dt.ReleaseQty,0)) as ReleaseQty,sum(isnull(dt.HoldQty,0)-isnull(dt.ReleaseQty,0)) as BalanceHoldQty "
-
-        vvcode = ""
-        vvcode = "ROWID,BRANCODE,LOCACODE,VOCHTYPE,VOCHNO,VOCHDATE,REFNO,REMARKS," & _
-                 "ITEMCODE,ITEMDESC,OPENINGQTY,INWARDQTY,OUTWARDQTY,HOLDQTY,RELEASEQTY,BALANCEHOLDQTY"
-
-        cmptitle = ""
-        cmptitle = "ROWID,TRANNO,OPENINGQTY,INWARDQTY,OUTWARDQTY,HOLDQTY,RELEASEQTY,BALANCEHOLDQTY"
 
         builderhstring.Append("<p class='ex1'>")
         builderhstring.Append("<table width='100%' align='center' border='1px' cellpadding='5' cellspacing='0' ")
@@ -636,8 +620,7 @@ Public Class WMSViewTran
         builderhstring.Append("</body>")
         builderhstring.Append("</html>")
 
-        strhtmlstring = builderhstring.ToString()
-        Return strhtmlstring
+        Return builderhstring.ToString()
 
     End Function
 
